@@ -5,7 +5,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private strFileName As String
-    Private strAppTitle As String
+    Private strAppTitle As String = "FrontViewer3"
     Private bitmapFile As Bitmap
     Private vmtViewMode As ViewModeType
     ''' <summary>
@@ -41,8 +41,8 @@ Partial Public Class frmMain
     ''' createMenuSize writes indexes 0 to 6, so each array must hold at least seven items before
     ''' Load runs.
     ''' </summary>
-    Friend MenuItem_SizePercent() As MenuItem
-    Friend MenuItem_SizePixel() As MenuItem
+    Friend MenuItem_SizePercent(6) As MenuItem
+    Friend MenuItem_SizePixel(6) As MenuItem
 
     Public Enum ViewModeType As Integer
         Normal = 0
@@ -103,7 +103,7 @@ Partial Public Class frmMain
                 OpenNewForm()
             Else
                 Dim siMultiplexInfo As New SoftwareInfo("FrontViewer3", "Commands")
-                Dim oOption As New SoftwareOption(siMultiplexInfo, "Option", SoftwareOption.SoftwareOptionType.sText, "")
+                Dim oOption As New SoftwareOption(siMultiplexInfo, "Option", SoftwareOption.SoftwareOptionType.SOT_STRING, "")
                 Dim i As Integer
                 ' Commands are stored as Option1 to OptionN, one per line; empty entries are
                 ' skipped.
@@ -694,7 +694,7 @@ Partial Public Class frmMain
                         End If
                         Dim cIcon As New ClassicIcon
                         Dim dcIconData As New ClassicIcon.ICONDATA
-                        cIcon.NewIcon(ClassicIcon.ICONTYPE.djIconIcon256, bitmapSave.Width, bitmapSave.Height, dcIconData)
+                        cIcon.NewIcon(ClassicIcon.ICONTYPE.Col_FULL, bitmapSave.Width, bitmapSave.Height, dcIconData)
                         Dim ix, iy As Integer
                         Dim clrWork As Color
                         For ix = 0 To bitmapSave.Width - 1

@@ -19,7 +19,7 @@ Public Class MultiplexConnecter
     Public Sub New()
         ' Field initializers run before this body, so soInfo already exists when it is passed
         ' here.
-        soOption = New SoftwareOption(soInfo, "Message", SoftwareOption.SoftwareOptionType.全項目, "")
+        soOption = New SoftwareOption(soInfo, "Message", SoftwareOption.SoftwareOptionType.SOT_STRING, "")
     End Sub
 
     Private soInfo As New SoftwareInfo("TalnotraSoft", "MultiplexConnecter")
