@@ -1,0 +1,67 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Pictures and modal dialogs for the tests: the program's own dialogs are answered from a timer
+''' on the test's thread while their modal loop runs.
+''' </summary>
+Module TestSupport
+
+    Public ReadOnly TempFolder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "fv3tests-" & Process.GetCurrentProcess.Id)).FullName
+
+    ''' <summary>
+    ''' Writes a picture whose left half is red and right half blue.
+    ''' </summary>
+    Public Function MakePicture(ByVal strName As String, ByVal intWidth As Integer, ByVal intHeight As Integer) As String
+        Dim strPath As String = Path.Combine(TempFolder, strName)
+        Using bmp As New Bitmap(intWidth, intHeight)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.Red)
+                g.FillRectangle(Brushes.Blue, intWidth \ 2, 0, intWidth - intWidth \ 2, intHeight)
+            End Using
+            bmp.Save(strPath, Imaging.ImageFormat.Png)
+        End Using
+        Return strPath
+    End Function
+
+    ''' <summary>
+    ''' Runs answer on the next modal form that opens on this thread, then stops; the caller may stop
+    ''' the returned timer when no form came.
+    ''' </summary>
+    Public Function WhenDialogOpens(ByVal answer As Action(Of Form)) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal AndAlso f.Visible Then
+                                       t.Stop()
+                                       answer(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' The text of a message box under Mono, which draws it instead of using a label.
+    ''' </summary>
+    Public Function MessageText(ByVal f As Form) As String
+        Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(fi Is Nothing, f.Text, CStr(fi.GetValue(f)))
+    End Function
+
+    Public Function NewMainForm() As frmMain
+        Return FrontViewer3.OpenNewForm()
+    End Function
+
+    Public Sub CloseAll()
+        For Each f As Form In New ArrayList(Application.OpenForms)
+            f.Close()
+        Next
+        Application.DoEvents()
+    End Sub
+
+End Module
