@@ -1,9 +1,5 @@
 Public Class OptionTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits WindowTests
 
     <Fact>
     Public Sub OptionsDialogShowsStoresAndAppliesTheOptions()

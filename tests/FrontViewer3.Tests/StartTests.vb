@@ -2,11 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 Public Class StartTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits WindowTests
 
     ''' <summary>
     ''' Runs Sub Main as the program starts it and reads the titles of its windows once its message
@@ -60,7 +56,8 @@ Public Class StartTests
         Dim strPicture As String = MakePicture("handed.png", 30, 20)
         Dim pFirst As Process = StartCopy("")
         Try
-            Threading.Thread.Sleep(5000)
+            ' The copies find each other by process name, so the first only has to be running.
+            Settle(Function() Process.GetProcessesByName("FrontViewer3").Length > 0)
             Dim pSecond As Process = StartCopy("""" & strPicture & """")
             Assert.True(pSecond.WaitForExit(60000))
         Finally

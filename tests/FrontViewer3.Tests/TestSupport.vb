@@ -53,6 +53,18 @@ Module TestSupport
         Return If(fi Is Nothing, f.Text, CStr(fi.GetValue(f)))
     End Function
 
+    ''' <summary>
+    ''' Pumps the window events until condition holds (5 seconds at most), or for a moment without
+    ''' one: the window manager answers size and state changes late.
+    ''' </summary>
+    Public Sub Settle(Optional ByVal condition As Func(Of Boolean) = Nothing)
+        Dim dateLimit As Date = Now.AddMilliseconds(If(condition Is Nothing, 300, 5000))
+        Do While Now < dateLimit AndAlso (condition Is Nothing OrElse Not condition())
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
     Public Function NewMainForm() As frmMain
         Return FrontViewer3.OpenNewForm()
     End Function
@@ -65,3 +77,15 @@ Module TestSupport
     End Sub
 
 End Module
+
+''' <summary>
+''' Closes every window that a test left open.
+''' </summary>
+Public MustInherit Class WindowTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+
+End Class

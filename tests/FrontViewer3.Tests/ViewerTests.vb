@@ -5,11 +5,7 @@ Imports System.Reflection
 ''' The jobs of one viewer window, run through its menus and dialogs.
 ''' </summary>
 Public Class ViewerTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits WindowTests
 
     <Fact>
     Public Sub OpenFileShowsPicturesAndRefusesGifAndUnreadableFiles()
@@ -34,6 +30,7 @@ Public Class ViewerTests
         Assert.Equal("FrontViewer3", f.Text)
 
         f.OpenFile(MakePicture("shown.png", 300, 200))
+        Settle(Function() f.ClientSize = New Size(300, 200))
         Assert.Equal("shown.png - FrontViewer3", f.Text)
         Assert.Equal(New Size(300, 200), f.picView.Size)
         Assert.Equal(New Size(300, 200), f.ClientSize)
@@ -135,6 +132,7 @@ Public Class ViewerTests
         Assert.Equal(New Size(100, 50), f.picView.Size)
         f.MenuItem_SizePixel(3).PerformClick()
         Assert.Equal(New Size(320, 240), f.picView.Size)
+        Settle(Function() f.ClientSize = New Size(320, 240))
         Assert.Equal(New Size(320, 240), f.ClientSize)
         WhenDialogOpens(Sub(d)
                             CType(d, frmPercentSize).PercentSize = 150
@@ -156,8 +154,11 @@ Public Class ViewerTests
     Public Sub FitWindowToPicture()
         Dim f As frmMain = NewMainForm()
         f.OpenFile(MakePicture("fit.png", 300, 200))
+        Settle()
         f.ClientSize = New Size(400, 350)
+        Settle()
         f.MenuItem_AttachFrameSize.PerformClick()
+        Settle(Function() f.ClientSize = New Size(300, 200))
         Assert.Equal(New Size(300, 200), f.ClientSize)
     End Sub
 
@@ -182,10 +183,7 @@ Public Class ViewerTests
         f.cMenuItem_ClearWindow.PerformClick()
         Assert.Equal(1.0, f.Opacity, 2)
         f.cMenuItem_Mini.PerformClick()
-        Dim dateLimit As Date = Now.AddSeconds(5)
-        Do While f.WindowState <> FormWindowState.Minimized AndAlso Now < dateLimit
-            Application.DoEvents()
-        Loop
+        Settle(Function() f.WindowState = FormWindowState.Minimized)
         Assert.Equal(FormWindowState.Minimized, f.WindowState)
     End Sub
 
@@ -225,10 +223,12 @@ Public Class ViewerTests
         Try
             Dim f As frmMain = NewMainForm()
             f.OpenFile(MakePicture("corner.png", 300, 200))
+            Settle()
             f.Location = New Point(400, 300)
-            Application.DoEvents()
+            Settle()
             Dim pointCorner As New Point(f.Right, f.Bottom)
             f.MenuItem_SizePercent(4).PerformClick()
+            Settle(Function() f.ClientSize = New Size(600, 400) AndAlso pointCorner = New Point(f.Right, f.Bottom))
             Assert.Equal(New Size(600, 400), f.ClientSize)
             Assert.Equal(pointCorner, New Point(f.Right, f.Bottom))
         Finally
