@@ -3,7 +3,7 @@ Public Class OptionTests
 
     <Fact>
     Public Sub OptionsDialogShowsStoresAndAppliesTheOptions()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         Dim fo As New frmOption
         fo.Show()
         Assert.Equal("25", fo.txtPercent(0).Text)

@@ -67,7 +67,7 @@ Public Class StartTests
         Assert.Equal("1", GetSetting("FrontViewer3", "MultiplexConnecter", "Message", ""))
 
         ' What the running copy does when the message arrives.
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         Dim wndProc As MethodInfo = GetType(frmMain).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
         wndProc.Invoke(f, {Message.Create(f.Handle, 1024, IntPtr.Zero, IntPtr.Zero)})
         Assert.Equal(2, colFormMain.Count)

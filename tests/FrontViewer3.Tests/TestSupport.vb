@@ -65,10 +65,6 @@ Module TestSupport
         Loop
     End Sub
 
-    Public Function NewMainForm() As frmMain
-        Return FrontViewer3.OpenNewForm()
-    End Function
-
     Public Sub CloseAll()
         For Each f As Form In New ArrayList(Application.OpenForms)
             f.Close()

@@ -9,7 +9,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub OpenFileShowsPicturesAndRefusesGifAndUnreadableFiles()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         Dim strMessage As String = Nothing
         WhenDialogOpens(Sub(d)
                             strMessage = MessageText(d)
@@ -38,7 +38,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub DroppedFilesOpenHereAndInNewWindows()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         Dim data As New DataObject(DataFormats.FileDrop, New String() {MakePicture("drop1.png", 20, 20), MakePicture("drop2.png", 20, 20)})
         Dim onDragDrop As MethodInfo = GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance)
         onDragDrop.Invoke(f, {New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
@@ -74,7 +74,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub SaveAsWritesBmpPngAndSquareIcons()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         f.OpenFile(MakePicture("saved.png", 32, 32))
         Assert.Null(SaveThroughDialog(f, 1))
         Using bmp As Bitmap = ReadPicture("saved.BMP")
@@ -103,7 +103,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub EditMenuFollowsTheOpenPictureAndTileCopyAsksForCounts()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         Popup(f.MenuItem_Edit)
         Assert.False(f.MenuItem_Copy.Enabled)
         Assert.False(f.MenuItem_TileCopy.Enabled)
@@ -126,7 +126,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub ViewSizePresetsAndDialogsScaleThePicture()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         f.OpenFile(MakePicture("size.png", 200, 100))
         f.MenuItem_SizePercent(1).PerformClick()
         Assert.Equal(New Size(100, 50), f.picView.Size)
@@ -152,7 +152,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub FitWindowToPicture()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         f.OpenFile(MakePicture("fit.png", 300, 200))
         Settle()
         f.ClientSize = New Size(400, 350)
@@ -164,7 +164,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub TitleAndFrameToggleAndTheModeIsKept()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         f.MenuItem_Title.PerformClick()
         Assert.Null(f.Menu)
         Assert.Equal(FormBorderStyle.None, f.FormBorderStyle)
@@ -177,7 +177,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub TranslucencyTogglesWithTheOptionPercentAndMinimize()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         f.cMenuItem_ClearWindow.PerformClick()
         Assert.Equal(0.5, f.Opacity, 2)
         f.cMenuItem_ClearWindow.PerformClick()
@@ -189,7 +189,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub NewWindowQuitAndTheLastCloseSavesTheViewMode()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         f.MenuItem_NewWindow.PerformClick()
         Assert.Equal(2, colFormMain.Count)
         CType(colFormMain(2), frmMain).MenuItem_Quit.PerformClick()
@@ -207,7 +207,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub VersionDialogShowsTheVersion()
-        Dim f As frmMain = NewMainForm()
+        Dim f As frmMain = OpenNewForm()
         Dim strVersion As String = Nothing
         WhenDialogOpens(Sub(d)
                             strVersion = CType(d, frmVersion).lblVersion.Text
@@ -221,7 +221,7 @@ Public Class ViewerTests
     Public Sub ResizingKeepsTheChosenCornerInPlace()
         soFixPoint.value = FixPointPosition.RightBottom
         Try
-            Dim f As frmMain = NewMainForm()
+            Dim f As frmMain = OpenNewForm()
             f.OpenFile(MakePicture("corner.png", 300, 200))
             Settle()
             f.Location = New Point(400, 300)
