@@ -46,6 +46,21 @@ Module TestSupport
     End Function
 
     ''' <summary>
+    ''' Runs act and returns the text of the message box that it showed, closing that box; Nothing
+    ''' when it showed none.
+    ''' </summary>
+    Public Function MessageShownBy(ByVal act As Action) As String
+        Dim strMessage As String = Nothing
+        Dim t As Timer = WhenDialogOpens(Sub(d)
+                                             strMessage = MessageText(d)
+                                             d.Close()
+                                         End Sub)
+        act()
+        t.Stop()
+        Return strMessage
+    End Function
+
+    ''' <summary>
     ''' The text of a message box under Mono, which draws it instead of using a label.
     ''' </summary>
     Public Function MessageText(ByVal f As Form) As String

@@ -10,22 +10,11 @@ Public Class ViewerTests
     <Fact>
     Public Sub OpenFileShowsPicturesAndRefusesGifAndUnreadableFiles()
         Dim f As frmMain = OpenNewForm()
-        Dim strMessage As String = Nothing
-        WhenDialogOpens(Sub(d)
-                            strMessage = MessageText(d)
-                            d.Close()
-                        End Sub)
-        f.OpenFile(Path.Combine(TempFolder, "moving.gif"))
-        Assert.Contains("GIF", strMessage)
+        Assert.Contains("GIF", MessageShownBy(Sub() f.OpenFile(Path.Combine(TempFolder, "moving.gif"))))
 
         Dim strBroken As String = Path.Combine(TempFolder, "broken.png")
         IO.File.WriteAllText(strBroken, "not a picture")
-        WhenDialogOpens(Sub(d)
-                            strMessage = MessageText(d)
-                            d.Close()
-                        End Sub)
-        f.OpenFile(strBroken)
-        Assert.Contains("ファイルを表示できません", strMessage)
+        Assert.Contains("ファイルを表示できません", MessageShownBy(Sub() f.OpenFile(strBroken)))
         Assert.Null(f.picView.Image)
         Assert.Equal("FrontViewer3", f.Text)
 
