@@ -158,6 +158,14 @@ Public Class ViewerTests
         Assert.Null(f.Menu)
         Assert.Equal(FormBorderStyle.None, f.FormBorderStyle)
         Assert.Equal(frmMain.ViewModeType.NoTitleFrame, CType(soLastMode.value, frmMain.ViewModeType))
+        ' A press on the picture moves the frameless window with the cursor.
+        Settle()
+        Dim pointWindow As Point = f.Location
+        Cursor.Position = f.PointToScreen(New Point(10, 10))
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.picView, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+        Cursor.Position += New Size(40, 30)
+        Settle(Function() f.Location <> pointWindow)
+        Assert.Equal(pointWindow + New Size(40, 30), f.Location)
         f.CMenuItem_ViewMode.PerformClick()
         Assert.Same(f.MainMenu1, f.Menu)
         Assert.Equal(FormBorderStyle.Sizable, f.FormBorderStyle)
