@@ -264,12 +264,12 @@ namespace net.talnotra.File
                         for (X = 0; X <= Ico.Width - 1; X += 8)
                         {
                             //1Byteのデータを作る
-                            intColData = Ico.Data[X, Y].Color * 128 + Ico.Data[X + 1, Y].Color * 64 + Ico.Data[X + 2, Y].Color * 32 + Ico.Data[X + 3, Y].Color * 16 + Ico.Data[X + 4, Y].Color * 8 + Ico.Data[X + 5, Y].Color * 4 + Ico.Data[X + 6, Y].Color * 2 + Ico.Data[X + 7, Y].Color;
+                            intColData = PixelColor(ref Ico, X, Y) * 128 + PixelColor(ref Ico, X + 1, Y) * 64 + PixelColor(ref Ico, X + 2, Y) * 32 + PixelColor(ref Ico, X + 3, Y) * 16 + PixelColor(ref Ico, X + 4, Y) * 8 + PixelColor(ref Ico, X + 5, Y) * 4 + PixelColor(ref Ico, X + 6, Y) * 2 + PixelColor(ref Ico, X + 7, Y);
                             // Only the first bytes of each padded row are filled; the padding
                             // bytes stay at zero from the array allocation.
                             btColorData[cnt * lnbWidth + cnt2] = (byte)intColData;
                             cnt2 = cnt2 + 1;
-                            if (cnt2 == Ico.Width / 8)
+                            if (cnt2 == (Ico.Width + 7) / 8)
                             {
                                 cnt = cnt + 1;
                                 cnt2 = 0;
@@ -284,10 +284,10 @@ namespace net.talnotra.File
                         {
                             // Two 4-bit palette indexes per byte, with the left pixel in the high
                             // nibble, so Color is expected to be 0 to 15.
-                            intColData = Ico.Data[X, Y].Color * 16 + Ico.Data[X + 1, Y].Color;
+                            intColData = Ico.Data[X, Y].Color * 16 + PixelColor(ref Ico, X + 1, Y);
                             btColorData[cnt * lnbWidth + cnt2] = (byte)intColData;
                             cnt2 = cnt2 + 1;
-                            if (cnt2 == Ico.Width / 2)
+                            if (cnt2 == (Ico.Width + 1) / 2)
                             {
                                 cnt = cnt + 1;
                                 cnt2 = 0;
@@ -342,10 +342,10 @@ namespace net.talnotra.File
                 for (X = 0; X <= Ico.Width - 1; X += 8)
                 {
                     //1Byteのデータを作る
-                    cnt3 = (int)Ico.Data[X, Y].clType * 128 + (int)Ico.Data[X + 1, Y].clType * 64 + (int)Ico.Data[X + 2, Y].clType * 32 + (int)Ico.Data[X + 3, Y].clType * 16 + (int)Ico.Data[X + 4, Y].clType * 8 + (int)Ico.Data[X + 5, Y].clType * 4 + (int)Ico.Data[X + 6, Y].clType * 2 + (int)Ico.Data[X + 7, Y].clType;
+                    cnt3 = PixelType(ref Ico, X, Y) * 128 + PixelType(ref Ico, X + 1, Y) * 64 + PixelType(ref Ico, X + 2, Y) * 32 + PixelType(ref Ico, X + 3, Y) * 16 + PixelType(ref Ico, X + 4, Y) * 8 + PixelType(ref Ico, X + 5, Y) * 4 + PixelType(ref Ico, X + 6, Y) * 2 + PixelType(ref Ico, X + 7, Y);
                     btAndData[cnt * lnbWidthAND + cnt2] = (byte)cnt3;
                     cnt2 = cnt2 + 1;
-                    if (cnt2 == Ico.Width / 8)
+                    if (cnt2 == (Ico.Width + 7) / 8)
                     {
                         cnt = cnt + 1;
                         cnt2 = 0;
@@ -356,6 +356,8 @@ namespace net.talnotra.File
             // The records are written one after another at the current position (record number
             // -1), so the write order has to match the offsets and sizes worked out above.
             short FileNo = (short)FileSystem.FreeFile();
+            // Binary mode keeps what an existing file holds past the new data, so it is removed first.
+            System.IO.File.Delete(strFileName);
             FileSystem.FileOpen(FileNo, strFileName, OpenMode.Binary);
             FileSystem.FilePut(FileNo, IconDir, -1);
             FileSystem.FilePut(FileNo, IconDirEntry, -1);
@@ -381,8 +383,7 @@ namespace net.talnotra.File
 
             int[] FileArray = { FileNo };
             FileSystem.FileClose(FileArray);
-            // This also returns false on every path, even after the file has been written.
-            return false;
+            return true;
         }
 
         // 色深度にもとづきWidthの値を取得
@@ -447,6 +448,17 @@ namespace net.talnotra.File
             R = (byte)(Col & 255);
             G = (byte)(((Col & 65535)) / 256);
             B = (byte)((Col & 16777215) / 65536);
+        }
+
+        // A row whose width is not a whole number of bytes is filled up with 0 past its last pixel.
+        private int PixelColor(ref ICONDATA Ico, int X, int Y)
+        {
+            return X < Ico.Width ? Ico.Data[X, Y].Color : 0;
+        }
+
+        private int PixelType(ref ICONDATA Ico, int X, int Y)
+        {
+            return X < Ico.Width ? (int)Ico.Data[X, Y].clType : 0;
         }
 
         // UDTの長さを求める

@@ -28,10 +28,27 @@ Public Class ClassicIconTests
             Next
         Next
         Dim strPath As String = Path.Combine(TempFolder, "padded.ico")
-        cIcon.SaveIcon(strPath, ico)
+        Assert.True(cIcon.SaveIcon(strPath, ico))
         Dim bytes() As Byte = IO.File.ReadAllBytes(strPath)
         Assert.Equal(6 + 16 + 40 + 2 * 4 + 24 * (4 + 4), bytes.Length)
         Assert.Equal(New Byte() {255, 255, 255, 0, 255, 255, 255, 0}, bytes.Skip(6 + 16 + 40 + 2 * 4).Take(8).ToArray())
+
+        ' A width that does not fill the last byte of a row: 10 pixels at 1 bit and 5 at 4 bits.
+        cIcon.NewIcon(ClassicIcon.ICONTYPE.Col_2, 10, 2, ico)
+        For x As Integer = 0 To 9
+            ico.Data(x, 0).Color = 1
+            ico.Data(x, 1).Color = 1
+        Next
+        Assert.True(cIcon.SaveIcon(strPath, ico))
+        bytes = IO.File.ReadAllBytes(strPath)
+        Assert.Equal(6 + 16 + 40 + 2 * 4 + 2 * (4 + 4), bytes.Length)
+        Assert.Equal(New Byte() {255, 192, 0, 0, 255, 192, 0, 0}, bytes.Skip(6 + 16 + 40 + 2 * 4).Take(8).ToArray())
+        cIcon.NewIcon(ClassicIcon.ICONTYPE.Col_16, 5, 1, ico)
+        For x As Integer = 0 To 4
+            ico.Data(x, 0).Color = x + 1
+        Next
+        Assert.True(cIcon.SaveIcon(strPath, ico))
+        Assert.Equal(New Byte() {&H12, &H34, &H50, 0}, IO.File.ReadAllBytes(strPath).Skip(6 + 16 + 40 + 16 * 4).Take(4).ToArray())
     End Sub
 
 End Class
