@@ -106,6 +106,7 @@ Public Class MultiplexConnecter
             data.lpData = IPPointer.ToInt32
 
             Call SendMessage(hWnd, WM_USER, 0, data)
+            Marshal.FreeHGlobal(IPPointer)
 
         Catch ex As Exception
 
