@@ -224,6 +224,8 @@ Partial Public Class frmMain
 
         If bitmapFile Is Nothing Then Exit Sub
         Dim sizeorig As Size = bitmapFile.Size
+        ' A scaled copy shown before is released once another image takes its place.
+        Dim imageOld As Image = picView.Image
 
         ' At the original size the bitmap is shown as is, with no copy made.
         If sizeorig.Width = sizeView.Width And sizeorig.Height = sizeView.Height Then
@@ -253,8 +255,10 @@ Partial Public Class frmMain
                     g.InterpolationMode = Drawing2D.InterpolationMode.Low
             End Select
             g.DrawImage(bitmapFile, 0, 0, sizeView.Width, sizeView.Height)
+            g.Dispose()
             picView.Image = bitmapView
         End If
+        If Not imageOld Is Nothing AndAlso Not imageOld Is bitmapFile Then imageOld.Dispose()
 
     End Sub
 
@@ -494,8 +498,10 @@ Partial Public Class frmMain
         Dim strExt As String = System.IO.Path.GetExtension(strThisFilePath)
         If strExt = ".gif" Or strExt = ".GIF" Then ShowGifMsgbox() : Exit Sub
         Try
-            ' The file stays locked while bitmapFile refers to this Bitmap.
-            bitmapFile = New Bitmap(strThisFilePath)
+            ' The file stays locked while bitmapFile refers to this Bitmap; the one it replaces is released.
+            Dim bitmapOpened As New Bitmap(strThisFilePath)
+            If Not bitmapFile Is Nothing Then bitmapFile.Dispose()
+            bitmapFile = bitmapOpened
             strFileName = System.IO.Path.GetFileName(strThisFilePath)
             ' The anchor is taken before the size changes and reapplied after the frame has been
             ' fitted, so the chosen corner stays in place.
@@ -520,6 +526,7 @@ Partial Public Class frmMain
             Dim IData As IDataObject = Clipboard.GetDataObject()
             Dim objBitmapData As Object = IData.GetData(DataFormats.Bitmap)
             If Not objBitmapData Is Nothing Then
+                If Not bitmapFile Is Nothing Then bitmapFile.Dispose()
                 bitmapFile = CType(objBitmapData, Bitmap)
                 strFileName = "未保存の画像"
                 CalculateFixedIfMoved()
@@ -828,6 +835,7 @@ Partial Public Class frmMain
                     g.DrawImage(bitmapFile, iHorizon * picView.Width, iVertical * picView.Height, sizeView.Width, sizeView.Height)
                 Next
             Next
+            g.Dispose()
             Clipboard.SetDataObject(bitmapWork)
 
         End If
