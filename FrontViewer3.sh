@@ -4,7 +4,7 @@
 # that binary named FrontViewer3; then a second start finds the running copy
 # (MultiplexConnecter.IfRunProcessInit) and hands its files over, as on Windows.
 set -e
-src=$(cd "$(dirname "$0")" && pwd)/002_nettalnotraFrontViewer3/src
+src=$(cd "$(dirname "$0")" && pwd)/src/net.talnotra.FrontViewer3
 out=$src/bin/Debug/net48
 [ -f "$out/FrontViewer3.exe" ] || dotnet build "$src" >&2
 [ -x "$out/FrontViewer3" ] || cp "$(readlink -f "$(command -v mono)")" "$out/FrontViewer3"
