@@ -1,5 +1,4 @@
 using System;
-using Microsoft;
 using Microsoft.VisualBasic;
 
 namespace net.talnotra.File
@@ -64,7 +63,7 @@ namespace net.talnotra.File
         {
             // Rejects zero or negative sizes and values outside the four defined colour types; on
             // rejection Ico is left unchanged.
-            if (Width > 0 && Height > 0 && (int)ColorType >= 0 && (int)ColorType <= 3)
+            if (Width > 0 && Height > 0 && ColorType >= ICONTYPE.Col_2 && ColorType <= ICONTYPE.Col_FULL)
             {
                 Ico.Data = new ICONCOLOR[Width, Height];
                 Ico.Width = Width;
@@ -92,7 +91,7 @@ namespace net.talnotra.File
                 }
                 // The palette has 2^ColorDepth entries, so 2, 16 or 256 for the indexed depths,
                 // and 2^24 for true colour.
-                Ico.Pal = new RGBDATA[(int)(Math.Round(Math.Pow(2, Ico.ColorDepth) - 1) + 1)];
+                Ico.Pal = new RGBDATA[(int)Math.Pow(2, Ico.ColorDepth)];
                 // For 1 bit, entry 0 stays black from the zeroed array and entry 1 becomes white.
                 DefaultPalette(ref Ico);
                 return true;
@@ -194,7 +193,7 @@ namespace net.talnotra.File
             /// <summary>
             /// Unused fourth byte, so that each palette entry takes 4 bytes in the file.
             /// </summary>
-            public byte n;
+            public byte Reserved;
         }
 
         //アイコンデータ保存
@@ -211,7 +210,7 @@ namespace net.talnotra.File
             // The casts keep only the low byte, so a size of 256 is stored as 0.
             IconDirEntry.bWidth = (byte)Ico.Width;
             IconDirEntry.bHeight = (byte)Ico.Height;
-            int ColCount = GetColorCount(ref Ico.ColorDepth);
+            int ColCount = GetColorCount(Ico.ColorDepth);
             // The count is stored modulo 256 because the field is one byte, so 256 colours is
             // written as 0, and true colour also gives 0.
             IconDirEntry.bColorCount = (byte)(ColCount % 256);
@@ -244,7 +243,7 @@ namespace net.talnotra.File
             BmpInfoHeader.biSizeImage = Ico.Height * (lnbWidth + lnbWidthAND);
 
             //アイコンXORデータ作成
-            byte[] btColorData = new byte[lnbWidth * Ico.Height - 1 + 1];
+            byte[] btColorData = new byte[lnbWidth * Ico.Height];
             int cnt = 0;
             int cnt2 = 0;
             int intColData;
@@ -259,7 +258,7 @@ namespace net.talnotra.File
             {
                 case 1:
                     // 色深度1Bit（白黒）
-                    for (Y = Ico.Height - 1; Y >= 0; Y += -1)
+                    for (Y = Ico.Height - 1; Y >= 0; Y--)
                     {
                         for (X = 0; X <= Ico.Width - 1; X += 8)
                         {
@@ -278,7 +277,7 @@ namespace net.talnotra.File
                     }
                     break;
                 case 4:
-                    for (Y = Ico.Height - 1; Y >= 0; Y += -1)
+                    for (Y = Ico.Height - 1; Y >= 0; Y--)
                     {
                         for (X = 0; X <= Ico.Width - 1; X += 2)
                         {
@@ -296,9 +295,9 @@ namespace net.talnotra.File
                     }
                     break;
                 case 8:
-                    for (Y = Ico.Height - 1; Y >= 0; Y += -1)
+                    for (Y = Ico.Height - 1; Y >= 0; Y--)
                     {
-                        for (X = 0; X <= Ico.Width - 1; X += 1)
+                        for (X = 0; X <= Ico.Width - 1; X++)
                         {
                             btColorData[cnt * lnbWidth + cnt2] = (byte)Ico.Data[X, Y].Color;
                             cnt2 = cnt2 + 1;
@@ -312,9 +311,9 @@ namespace net.talnotra.File
                     break;
                 case 24:
                     // RGBカラー
-                    for (Y = Ico.Height - 1; Y >= 0; Y += -1)
+                    for (Y = Ico.Height - 1; Y >= 0; Y--)
                     {
-                        for (X = 0; X <= Ico.Width - 1; X += 1)
+                        for (X = 0; X <= Ico.Width - 1; X++)
                         {
                             Col2RGB(Ico.Data[X, Y].Color, ref r, ref g, ref b);
                             // True-colour pixels are written in blue, green, red order.
@@ -322,7 +321,7 @@ namespace net.talnotra.File
                             btColorData[cnt * lnbWidth + cnt2 + 1] = g;
                             btColorData[cnt * lnbWidth + cnt2 + 2] = r;
                             cnt2 = cnt2 + 3;
-                            if (cnt2 == (int)(Ico.Width * 3))
+                            if (cnt2 == Ico.Width * 3)
                             {
                                 cnt = cnt + 1;
                                 cnt2 = 0;
@@ -333,17 +332,17 @@ namespace net.talnotra.File
             }
 
             //アイコンANDデータ作成
-            byte[] btAndData = new byte[lnbWidthAND * Ico.Height - 1 + 1];
-            int cnt3 = 0;
+            byte[] btAndData = new byte[lnbWidthAND * Ico.Height];
+            int intAndData;
             cnt = 0;
             cnt2 = 0;
-            for (Y = Ico.Height - 1; Y >= 0; Y += -1)
+            for (Y = Ico.Height - 1; Y >= 0; Y--)
             {
                 for (X = 0; X <= Ico.Width - 1; X += 8)
                 {
                     //1Byteのデータを作る
-                    cnt3 = PixelType(ref Ico, X, Y) * 128 + PixelType(ref Ico, X + 1, Y) * 64 + PixelType(ref Ico, X + 2, Y) * 32 + PixelType(ref Ico, X + 3, Y) * 16 + PixelType(ref Ico, X + 4, Y) * 8 + PixelType(ref Ico, X + 5, Y) * 4 + PixelType(ref Ico, X + 6, Y) * 2 + PixelType(ref Ico, X + 7, Y);
-                    btAndData[cnt * lnbWidthAND + cnt2] = (byte)cnt3;
+                    intAndData = PixelType(ref Ico, X, Y) * 128 + PixelType(ref Ico, X + 1, Y) * 64 + PixelType(ref Ico, X + 2, Y) * 32 + PixelType(ref Ico, X + 3, Y) * 16 + PixelType(ref Ico, X + 4, Y) * 8 + PixelType(ref Ico, X + 5, Y) * 4 + PixelType(ref Ico, X + 6, Y) * 2 + PixelType(ref Ico, X + 7, Y);
+                    btAndData[cnt * lnbWidthAND + cnt2] = (byte)intAndData;
                     cnt2 = cnt2 + 1;
                     if (cnt2 == (Ico.Width + 7) / 8)
                     {
@@ -355,7 +354,7 @@ namespace net.talnotra.File
 
             // The records are written one after another at the current position (record number
             // -1), so the write order has to match the offsets and sizes worked out above.
-            short FileNo = (short)FileSystem.FreeFile();
+            int FileNo = FileSystem.FreeFile();
             // Binary mode keeps what an existing file holds past the new data, so it is removed first.
             System.IO.File.Delete(strFileName);
             FileSystem.FileOpen(FileNo, strFileName, OpenMode.Binary);
@@ -369,7 +368,7 @@ namespace net.talnotra.File
                 case 4:
                 case 8:
                     // パレットデータ作成
-                    for (lngP = 0; lngP <= ColCount - 1; lngP += 1)
+                    for (lngP = 0; lngP <= ColCount - 1; lngP++)
                     {
                         FileSystem.FilePut(FileNo, Ico.Pal[lngP], -1);
                     }
@@ -381,8 +380,7 @@ namespace net.talnotra.File
             FileSystem.FilePut(FileNo, btColorData, -1, false, false);
             FileSystem.FilePut(FileNo, btAndData, -1, false, false);
 
-            int[] FileArray = { FileNo };
-            FileSystem.FileClose(FileArray);
+            FileSystem.FileClose(FileNo);
             return true;
         }
 
@@ -408,13 +406,13 @@ namespace net.talnotra.File
             {
                 // Rounds the row length up to the next multiple of 4; for example 10 bytes becomes
                 // Int(10/4 + 1) * 4 = 12, while 4 bytes is left as is.
-                ret = (int)(Math.Round(Microsoft.VisualBasic.Conversion.Int(ret / 4d + 1d) * 4d));
+                ret = (int)(Math.Round(Conversion.Int(ret / 4d + 1d) * 4d));
             }
             return ret;
         }
 
         // 色深度から色数を求める
-        private int GetColorCount(ref int Depth)
+        private int GetColorCount(int Depth)
         {
             int ret = 0;
             switch (Depth)
@@ -446,7 +444,7 @@ namespace net.talnotra.File
             // Color keeps red in the low byte, green in the next one and blue in the third, so
             // 0x0000FF is pure red.
             R = (byte)(Col & 255);
-            G = (byte)(((Col & 65535)) / 256);
+            G = (byte)((Col & 65535) / 256);
             B = (byte)((Col & 16777215) / 65536);
         }
 
