@@ -85,18 +85,17 @@ Partial Public Class frmMain
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        Const WM_COPYDATA As Integer = 1024&
         ' Only this message number is handled here; every other message goes to the base handler.
-        If m.Msg = WM_COPYDATA Then
+        If m.Msg = MultiplexConnecter.WM_USER Then
 
-            Dim oConnecter As New net.talnotra.StandardSoftware.MultiplexConnecter '多重起動情報をやり取りするクラス
+            Dim oConnecter As New MultiplexConnecter '多重起動情報をやり取りするクラス
             oConnecter.SoftwareOptionSoftwareName = "FrontViewer3"
             Application.DoEvents()
             ' A missing or non-numeric count stays 0 and just opens an empty window.
-            Dim intCount As String = oConnecter.GetMessageFromSoftwareOption
+            Dim strCount As String = oConnecter.GetMessageFromSoftwareOption
             Dim intMessageCount As Integer = 0
             Try
-                intMessageCount = CType(intCount, Integer)
+                intMessageCount = CType(strCount, Integer)
             Catch exIgnore As Exception
             End Try
             If intMessageCount = 0 Then
@@ -146,7 +145,7 @@ Partial Public Class frmMain
     Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim i As Integer
         For i = 1 To colFormMain.Count
-            If CType(colFormMain.Item(i), frmMain) Is Me Then
+            If colFormMain.Item(i) Is Me Then
                 colFormMain.Remove(i)
                 Exit For
             End If
@@ -171,12 +170,12 @@ Partial Public Class frmMain
         For i = 0 To 6
             MenuItem_SizePercent(i) = New MenuItem
             MenuItem_ViewSize.MenuItems.Add(MenuItem_InputPercent.Index, MenuItem_SizePercent(i))
-            AddHandler CType(MenuItem_SizePercent(i), System.Windows.Forms.MenuItem).Click, AddressOf MenuItem_SizePercent_Click
+            AddHandler MenuItem_SizePercent(i).Click, AddressOf MenuItem_SizePercent_Click
         Next
         For i = 0 To 6
             MenuItem_SizePixel(i) = New MenuItem
             MenuItem_ViewSize.MenuItems.Add(MenuItem_InputSize.Index, MenuItem_SizePixel(i))
-            AddHandler CType(MenuItem_SizePixel(i), System.Windows.Forms.MenuItem).Click, AddressOf MenuItem_SizePixel_Click
+            AddHandler MenuItem_SizePixel(i).Click, AddressOf MenuItem_SizePixel_Click
         Next
         refreshMenuSize()
     End Sub
@@ -192,7 +191,7 @@ Partial Public Class frmMain
                 .Visible = soSizePercent_Enable(i).value
                 ' Each preset gets the next value from its own base, so the seven percent items
                 ' and the seven pixel items all get distinct shortcuts.
-                .Shortcut = 131184 + i
+                .Shortcut = Shortcut.CtrlF1 + i
             End With
             On Error GoTo 0
         Next
@@ -201,7 +200,7 @@ Partial Public Class frmMain
             With MenuItem_SizePixel(i)
                 .Text = CStr(soSizePixelWidth(i).value) & " x " & CStr(soSizePixelHeight(i).value)
                 .Visible = soSizePixel_Enable(i).value
-                .Shortcut = 196720 + i
+                .Shortcut = Shortcut.CtrlShiftF1 + i
             End With
             On Error GoTo 0
         Next
@@ -277,8 +276,7 @@ Partial Public Class frmMain
 
     Private Sub resizeOriginal()
         If bitmapFile Is Nothing Then Exit Sub
-        Dim sizeorig As Size = bitmapFile.Size
-        sizeView = sizeorig
+        sizeView = bitmapFile.Size
     End Sub
 
     Private Sub runOptionedActionOnSizeChange()
@@ -311,7 +309,7 @@ Partial Public Class frmMain
             ' In framed mode the width is held at no less than 260 while the client size is set,
             ' then the limit is lifted so the window can be shrunk again.
             If vmtViewMode = ViewModeType.Normal Then .MinimumSize = New Size(260, 0)
-            .clientSize = picView.Size
+            .ClientSize = picView.Size
             If vmtViewMode = ViewModeType.Normal Then .MinimumSize = New Size(0, 0)
         End With
         On Error GoTo 0
@@ -338,7 +336,7 @@ Partial Public Class frmMain
             Application.DoEvents()
 
             If vmtViewMode = ViewModeType.Normal Then .MinimumSize = New Size(260, 0)
-            .clientSize = sizeTempRate
+            .ClientSize = sizeTempRate
             If vmtViewMode = ViewModeType.Normal Then .MinimumSize = New Size(0, 0)
             .AutoScroll = True
             Application.DoEvents()
@@ -823,8 +821,7 @@ Partial Public Class frmMain
             ' The canvas is the picture size times the counts, for example 100 x 80 with 3 across
             ' and 2 down gives 300 x 160.
             Dim sizeWork As Size = New Size(picView.Width * intCountHorizon, picView.Height * intCountVertical)
-            Dim sizeTemp As Size = sizeWork
-            Dim bitmapWork As Bitmap = New Bitmap(picView.Image, sizeTemp)
+            Dim bitmapWork As Bitmap = New Bitmap(picView.Image, sizeWork)
             Dim g As Graphics = Graphics.FromImage(bitmapWork)
 
             Dim iHorizon, iVertical As Integer
