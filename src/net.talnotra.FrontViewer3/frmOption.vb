@@ -206,7 +206,6 @@ Public Class frmOption
     End Sub
     Private Sub applyOptions()
         Dim i As Integer
-        Dim bool As Boolean = True
         For i = 0 To 6
             soSizePercent_Enable(i).value = chkPercent(i).Checked
             ' A blank, non-numeric or Integer-overflowing entry makes CInt fail. The error is
@@ -226,21 +225,21 @@ Public Class frmOption
         Next
         ' Only one radio per group can be checked. If none is checked, for example because the
         ' stored value matched no Case on load, the stored setting stays as it was.
-        If rdoFixLeftTop.Checked = bool Then soFixPoint.value = FrontViewer3.FixPointPosition.LeftTop
-        If rdoFixRightTop.Checked = bool Then soFixPoint.value = FrontViewer3.FixPointPosition.RightTop
-        If rdoFixCenter.Checked = bool Then soFixPoint.value = FrontViewer3.FixPointPosition.Center
-        If rdoFixLeftBottom.Checked = bool Then soFixPoint.value = FrontViewer3.FixPointPosition.LeftBottom
-        If rdoFixRightBottom.Checked = bool Then soFixPoint.value = FrontViewer3.FixPointPosition.RightBottom
-        If rdoFixNoFix.Checked = bool Then soFixPoint.value = FrontViewer3.FixPointPosition.NoFix
-        If rdoSizeAttach.Checked = bool Then soOnSizeChange.value = FrontViewer3.OnSizeChangeAction.Attach
-        If rdoSizeRate.Checked = bool Then soOnSizeChange.value = FrontViewer3.OnSizeChangeAction.ChangeWithKeepRate
-        If rdoSizeNoChange.Checked = bool Then soOnSizeChange.value = FrontViewer3.OnSizeChangeAction.NoChange
+        If rdoFixLeftTop.Checked Then soFixPoint.value = FrontViewer3.FixPointPosition.LeftTop
+        If rdoFixRightTop.Checked Then soFixPoint.value = FrontViewer3.FixPointPosition.RightTop
+        If rdoFixCenter.Checked Then soFixPoint.value = FrontViewer3.FixPointPosition.Center
+        If rdoFixLeftBottom.Checked Then soFixPoint.value = FrontViewer3.FixPointPosition.LeftBottom
+        If rdoFixRightBottom.Checked Then soFixPoint.value = FrontViewer3.FixPointPosition.RightBottom
+        If rdoFixNoFix.Checked Then soFixPoint.value = FrontViewer3.FixPointPosition.NoFix
+        If rdoSizeAttach.Checked Then soOnSizeChange.value = FrontViewer3.OnSizeChangeAction.Attach
+        If rdoSizeRate.Checked Then soOnSizeChange.value = FrontViewer3.OnSizeChangeAction.ChangeWithKeepRate
+        If rdoSizeNoChange.Checked Then soOnSizeChange.value = FrontViewer3.OnSizeChangeAction.NoChange
         soOnOpen_Attach.value = chkOpenAttach.Checked
         soOnOpen_OriginalSize.value = chkOpenOrignalSize.Checked
         soOnOpen_NewWindow.value = chkOpenNewWindow.Checked
-        If rdoStartupLastMode.Checked = bool Then soStartUpViewMode.value = FrontViewer3.StartUpViewMode.LastMode
-        If rdoStartupNormal.Checked = bool Then soStartUpViewMode.value = FrontViewer3.StartUpViewMode.Normal
-        If rdoStartupNoTitle.Checked = bool Then soStartUpViewMode.value = FrontViewer3.StartUpViewMode.NoTitleFrame
+        If rdoStartupLastMode.Checked Then soStartUpViewMode.value = FrontViewer3.StartUpViewMode.LastMode
+        If rdoStartupNormal.Checked Then soStartUpViewMode.value = FrontViewer3.StartUpViewMode.Normal
+        If rdoStartupNoTitle.Checked Then soStartUpViewMode.value = FrontViewer3.StartUpViewMode.NoTitleFrame
         soClearWindow.value = chkClearWindow.Checked
         On Error Resume Next
         soClearWindowOpacity.value = CInt(txtClearWindow.Text)

@@ -1,8 +1,7 @@
 Public Class frmPixelSize
     Public Property PixelSize() As System.Drawing.Size
         Get
-            Dim size As New System.Drawing.Size(nudWidth.Value, nudHeight.Value)
-            Return size
+            Return New System.Drawing.Size(nudWidth.Value, nudHeight.Value)
         End Get
         Set(ByVal Value As System.Drawing.Size)
             ' Each side must be 1 to 10000 or the setter throws; an out-of-range width throws
