@@ -95,14 +95,13 @@ Public Class MultiplexConnecter
             strMessage += Chr(0)
 
             Dim IPPointer As IntPtr
-            Dim str As String = strMessage
-            IPPointer = Marshal.StringToHGlobalAnsi(str)
+            IPPointer = Marshal.StringToHGlobalAnsi(strMessage)
 
             Dim data As COPYDATASTRUCT
 
             data.dwData = 0
-            ' str already ends in Chr(0). For "ab", LenB counts 3 bytes, so cbData is 4.
-            data.cbData = LenB(str) + 1 'nullまで入れるため
+            ' strMessage already ends in Chr(0). For "ab", LenB counts 3 bytes, so cbData is 4.
+            data.cbData = LenB(strMessage) + 1 'nullまで入れるため
             data.lpData = IPPointer.ToInt32
 
             Call SendMessage(hWnd, WM_USER, 0, data)

@@ -57,7 +57,7 @@ Public Class SoftwareOption
         ' mvarOptionType must be set before this call because the conversion picks its target type
         ' from it. A default that cannot convert becomes the type's zero value, or the current
         ' time for dates.
-        Dim Res As Boolean = VntToTypeValue(newDefaultValue, mvarDefaultValue)
+        VntToTypeValue(newDefaultValue, mvarDefaultValue)
     End Sub
     Public Property DefaultValue() As Object
         Get
@@ -92,7 +92,7 @@ Public Class SoftwareOption
             Try
                 ' Conversion failures are handled inside VntToTypeValue, leaving mvarValue at the
                 ' type's zero value.
-                Dim Res As Boolean = VntToTypeValue(newValue, mvarValue)
+                VntToTypeValue(newValue, mvarValue)
             Catch ex As Exception
 
             End Try
@@ -133,15 +133,15 @@ err1:
 
         Select Case mvarOptionType
             Case SoftwareOption.SoftwareOptionType.SOT_BOOLEAN
-                varToValue = CBool(False)
+                varToValue = False
             Case SoftwareOption.SoftwareOptionType.SOT_BYTE
                 varToValue = CByte(0)
             Case SoftwareOption.SoftwareOptionType.SOT_DATE
-                varToValue = CDate(Now())
+                varToValue = Now
             Case SoftwareOption.SoftwareOptionType.SOT_DECIMAL
                 varToValue = CDec(0)
             Case SoftwareOption.SoftwareOptionType.SOT_DOUBLE
-                varToValue = CDbl(0.0)
+                varToValue = 0.0
             Case SoftwareOption.SoftwareOptionType.SOT_INTEGER
                 varToValue = CInt(0)
             Case SoftwareOption.SoftwareOptionType.SOT_LONG
@@ -149,7 +149,7 @@ err1:
             Case SoftwareOption.SoftwareOptionType.SOT_SINGLE
                 varToValue = CSng(0.0)
             Case SoftwareOption.SoftwareOptionType.SOT_STRING
-                varToValue = CStr("")
+                varToValue = ""
         End Select
         VntToTypeValue = False
     End Function
