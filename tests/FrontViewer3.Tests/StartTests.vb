@@ -69,14 +69,14 @@ Public Class StartTests
         ' What the running copy does when the message arrives.
         Dim f As frmMain = OpenNewForm()
         Dim wndProc As MethodInfo = GetType(frmMain).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        wndProc.Invoke(f, {Message.Create(f.Handle, 1024, IntPtr.Zero, IntPtr.Zero)})
+        wndProc.Invoke(f, {Message.Create(f.Handle, MultiplexConnecter.WM_USER, IntPtr.Zero, IntPtr.Zero)})
         Assert.Equal(2, colFormMain.Count)
         Assert.Equal("handed.png - FrontViewer3", CType(colFormMain(2), frmMain).Text)
         Assert.Equal("", GetSetting("FrontViewer3", "Commands", "Option1", ""))
         Assert.Equal("", GetSetting("FrontViewer3", "MultiplexConnecter", "Message", ""))
 
         SaveSetting("FrontViewer3", "MultiplexConnecter", "Message", "0")
-        wndProc.Invoke(f, {Message.Create(f.Handle, 1024, IntPtr.Zero, IntPtr.Zero)})
+        wndProc.Invoke(f, {Message.Create(f.Handle, MultiplexConnecter.WM_USER, IntPtr.Zero, IntPtr.Zero)})
         Assert.Equal(3, colFormMain.Count)
         Assert.Equal("FrontViewer3", CType(colFormMain(3), frmMain).Text)
     End Sub

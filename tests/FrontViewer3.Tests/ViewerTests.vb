@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' The jobs of one viewer window, run through its menus and dialogs.
+''' What one viewer window does, run through its menus and dialogs.
 ''' </summary>
 Public Class ViewerTests
     Inherits WindowTests
